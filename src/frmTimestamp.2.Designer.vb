@@ -1,0 +1,56 @@
+Partial Class FrmTimestamp
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents MnuMain As System.Windows.Forms.MenuStrip
+    Friend WithEvents MnuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuFileItemQuit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuHelpItemVersion As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripFolder As System.Windows.Forms.ToolStrip
+    Friend WithEvents TsCboFolder As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents TsBtnOpenFolder As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripContainer1 As System.Windows.Forms.ToolStripContainer
+    Friend WithEvents DgvFile As System.Windows.Forms.DataGridView
+    Friend WithEvents TxtMessage As System.Windows.Forms.TextBox
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SBtnWarning As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents SBtnCritical As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents SBtnInformation As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents SBtnSuccess As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents SBtnNoAction As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents SBtnSerious As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents TsBtnRefreshFolder As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TsBtnGoToParentFolder As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripTimestamp As System.Windows.Forms.ToolStrip
+    Friend WithEvents TsLblCreationTime As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents TsTxtCreationTime As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents TsLblLastwriteTime As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents TsTxtLastwriteTime As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents TsLblLastaccessTime As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents TsTxtLastaccessTime As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents TsBtnTimeCopy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TsBtnTimePaste As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SProDgvFileLoop As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents BottomToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents TopToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents RightToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents LeftToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents ContentPanel As System.Windows.Forms.ToolStripContentPanel
+    Friend WithEvents ToolStripRename As System.Windows.Forms.ToolStrip
+    Friend WithEvents TsLblRenameFirst As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents TsTxtRenameFirst As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents TsLblRenameLength As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents TsTxtRenameLength As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents TsLblRenameStart As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents TsTxtRenameStart As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents TsLblRenameStep As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents TsTxtRenameStep As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents TsBtnRenameCheck As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TsBtnRenameExec As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TsBtnTimeProtect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TsBtnTimeCheck As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TsBtnRenameProtect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MnuTool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuToolItemTimestamp As System.Windows.Forms.ToolStripMenuItem
+End Class
