@@ -205,7 +205,7 @@ Partial Public Class FrmTimestamp
 
                 ' A slot holding CommandNothing keeps its button hidden, so the visible buttons
                 ' can have gaps between them.
-                If gcXmlConfig.m_cCommand.Item(iCount) = ChTimestamp.ClsCommand.EnumCommandType.CommandNothing Then
+                If gcXmlConfig.m_cCommand.pCommandType(iCount) = ChTimestamp.ClsCommand.EnumCommandType.CommandNothing Then
                     cToolStripButton.Visible = False
                 Else
                     ' The display style follows which of image path and text are set. Neither or
@@ -245,7 +245,7 @@ Partial Public Class FrmTimestamp
                         With gcMessage
                             .pErrorLevel = ClsMessage.eErrorLevel.TextLv
                             .pErrorMessage = String.Format("[{0:00}:{1}][{2}][{3}][{4}]", iCount _
-                                                                                        , gcXmlConfig.m_cCommand.Item(iCount) _
+                                                                                        , gcXmlConfig.m_cCommand.pCommandType(iCount) _
                                                                                         , gcXmlConfig.m_cCommand.pBtnImage(iCount) _
                                                                                         , gcXmlConfig.m_cCommand.pBtnText(iCount) _
                                                                                         , gcXmlConfig.m_cCommand.pBtnToolTipText(iCount))
@@ -396,6 +396,30 @@ Partial Public Class FrmTimestamp
         If Me.WindowState <> FormWindowState.Maximized Then
             gcXmlConfig.pSplitterDistance = SplitContainer1.SplitterDistance
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the folder shown, the window size and the column widths with the other settings in
+    ''' ChTimestamp.xml for the next start. The size is kept only while the window is not maximized,
+    ''' as the splitter distance is.
+    ''' </summary>
+    Private Sub Form_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        gcXmlConfig.pHomeDirectory = TsCboFolder.Text
+        If Me.WindowState <> FormWindowState.Maximized Then
+            gcXmlConfig.pWindowSize = Me.Size
+        End If
+        gcXmlConfig.pWidthFileImage = DgvFile.Columns.Item("FILE_IMAGE").Width
+        gcXmlConfig.pWidthNo = DgvFile.Columns.Item("NO").Width
+        gcXmlConfig.pWidthAttrString = DgvFile.Columns.Item("ATTR_STRING").Width
+        gcXmlConfig.pWidthFileName = DgvFile.Columns.Item("FILE_NAME").Width
+        gcXmlConfig.pWidthExtension = DgvFile.Columns.Item("EXTENSION").Width
+        gcXmlConfig.pWidthFullName = DgvFile.Columns.Item("FULL_NAME").Width
+        gcXmlConfig.pWidthSizeB = DgvFile.Columns.Item("SIZE_B").Width
+        gcXmlConfig.pWidthSizeKB = DgvFile.Columns.Item("SIZE_KB").Width
+        gcXmlConfig.pWidthCreationTime = DgvFile.Columns.Item("CREATION_TIME").Width
+        gcXmlConfig.pWidthLastwriteTime = DgvFile.Columns.Item("LASTWRITE_TIME").Width
+        gcXmlConfig.pWidthLastaccessTime = DgvFile.Columns.Item("LASTACCESS_TIME").Width
+        gcXmlConfig.Save()
     End Sub
 
     Private Sub MnuFileItemQuit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuFileItemQuit.Click

@@ -5,8 +5,8 @@ Partial Public Class FrmTimestamp
     ''' Both shared fields are used by every handler here without a Nothing check, so they must be
     ''' assigned before the toolbar can raise events.
     ''' </summary>
-    Public Shared gcMessage As ClsMessage
-    Public Shared gcXmlConfig As ClsXmlConfig
+    Public Shared gcMessage As New ClsMessage
+    Public Shared gcXmlConfig As New ClsXmlConfig
 
 #Region "ツールバーの状態を設定するメソッド群"
 
