@@ -431,11 +431,11 @@ Partial Public Class FrmTimestamp
     ''' <summary>
     ''' Resets the message area to the initial message held in m_sInitMessage.
     ''' </summary>
-    Private Sub MnuEditItemTextClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MnuEditItemTextClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuEditItemTextClear.Click
         gcMessage.SetInitMessage(m_sInitMessage)
     End Sub
 
-    Private Sub MnuEditItemFileDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MnuEditItemFileDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuEditItemFileDelete.Click
         FileDeleteExec()
     End Sub
 #End Region
@@ -445,7 +445,7 @@ Partial Public Class FrmTimestamp
     ''' Each View item flips its own check mark and the matching column's visibility. It then stores
     ''' the new state in gcXmlConfig, the same value Form_Load reads to set the check mark.
     ''' </summary>
-    Private Sub MnuViewItemNo_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MnuViewItemNo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuViewItemNo.Click
 
         If MnuViewItemNo.Checked = False Then
             MnuViewItemNo.Checked = True
@@ -457,7 +457,7 @@ Partial Public Class FrmTimestamp
         gcXmlConfig.pViewNo = MnuViewItemNo.Checked
     End Sub
 
-    Private Sub MnuViewItemAttrString_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MnuViewItemAttrString_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuViewItemAttrString.Click
 
         If MnuViewItemAttrString.Checked = False Then
             MnuViewItemAttrString.Checked = True
@@ -469,7 +469,7 @@ Partial Public Class FrmTimestamp
         gcXmlConfig.pViewAttrString = MnuViewItemAttrString.Checked
     End Sub
 
-    Private Sub MnuViewItemFileName_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MnuViewItemFileName_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuViewItemFileName.Click
 
         If MnuViewItemFileName.Checked = False Then
             MnuViewItemFileName.Checked = True
@@ -481,7 +481,7 @@ Partial Public Class FrmTimestamp
         gcXmlConfig.pViewFileName = MnuViewItemFileName.Checked
     End Sub
 
-    Private Sub MnuViewItemExtension_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MnuViewItemExtension_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuViewItemExtension.Click
 
         If MnuViewItemExtension.Checked = False Then
             MnuViewItemExtension.Checked = True
@@ -493,7 +493,7 @@ Partial Public Class FrmTimestamp
         gcXmlConfig.pViewExtension = MnuViewItemExtension.Checked
     End Sub
 
-    Private Sub MnuViewItemFullName_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MnuViewItemFullName_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuViewItemFullName.Click
 
         If MnuViewItemFullName.Checked = False Then
             MnuViewItemFullName.Checked = True
@@ -505,7 +505,7 @@ Partial Public Class FrmTimestamp
         gcXmlConfig.pViewFullName = MnuViewItemFullName.Checked
     End Sub
 
-    Private Sub MnuViewItemSizeB_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MnuViewItemSizeB_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuViewItemSizeB.Click
 
         If MnuViewItemSizeB.Checked = False Then
             MnuViewItemSizeB.Checked = True
@@ -517,7 +517,7 @@ Partial Public Class FrmTimestamp
         gcXmlConfig.pViewSizeB = MnuViewItemSizeB.Checked
     End Sub
 
-    Private Sub MnuViewItemSizeKB_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MnuViewItemSizeKB_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuViewItemSizeKB.Click
 
         If MnuViewItemSizeKB.Checked = False Then
             MnuViewItemSizeKB.Checked = True
@@ -529,7 +529,7 @@ Partial Public Class FrmTimestamp
         gcXmlConfig.pViewSizeKB = MnuViewItemSizeKB.Checked
     End Sub
 
-    Private Sub MnuViewItemCreationTime_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MnuViewItemCreationTime_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuViewItemCreationTime.Click
 
         If MnuViewItemCreationTime.Checked = False Then
             MnuViewItemCreationTime.Checked = True
@@ -541,7 +541,7 @@ Partial Public Class FrmTimestamp
         gcXmlConfig.pViewCreationTime = MnuViewItemCreationTime.Checked
     End Sub
 
-    Private Sub MnuViewItemLastwriteTime_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MnuViewItemLastwriteTime_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuViewItemLastwriteTime.Click
 
         If MnuViewItemLastwriteTime.Checked = False Then
             MnuViewItemLastwriteTime.Checked = True
@@ -553,7 +553,7 @@ Partial Public Class FrmTimestamp
         gcXmlConfig.pViewLastwriteTime = MnuViewItemLastwriteTime.Checked
     End Sub
 
-    Private Sub MnuViewItemLastaccessTime_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MnuViewItemLastaccessTime_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuViewItemLastaccessTime.Click
 
         If MnuViewItemLastaccessTime.Checked = False Then
             MnuViewItemLastaccessTime.Checked = True
@@ -582,7 +582,7 @@ Partial Public Class FrmTimestamp
         gcXmlConfig.pChkTimestamp = MnuToolItemTimestamp.Checked
     End Sub
 
-    Private Sub MnuToolItemRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MnuToolItemRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuToolItemRename.Click
         If MnuToolItemRename.Checked = False Then
             MnuToolItemRename.Checked = True
             ToolStripRename.Visible = True
@@ -593,7 +593,7 @@ Partial Public Class FrmTimestamp
         gcXmlConfig.pChkRename = MnuToolItemRename.Checked
     End Sub
 
-    Private Sub MnuToolItemAttributes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MnuToolItemAttributes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuToolItemAttributes.Click
         If MnuToolItemAttributes.Checked = False Then
             MnuToolItemAttributes.Checked = True
             ToolStripAttributes.Visible = True
@@ -604,7 +604,7 @@ Partial Public Class FrmTimestamp
         gcXmlConfig.pChkAttributes = MnuToolItemAttributes.Checked
     End Sub
 
-    Private Sub MnuToolItemCommand_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MnuToolItemCommand_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuToolItemCommand.Click
         If MnuToolItemCommand.Checked = False Then
             MnuToolItemCommand.Checked = True
             ToolStripCommand.Visible = True
@@ -619,7 +619,7 @@ Partial Public Class FrmTimestamp
     ''' These three options only flip the check mark and store the flag in gcXmlConfig. Nothing else
     ''' on the form changes here.
     ''' </summary>
-    Private Sub MnuToolItemConfigPasteLastwriteTime_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MnuToolItemConfigPasteLastwriteTime_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuToolItemConfigPasteLastwriteTime.Click
         If MnuToolItemConfigPasteLastwriteTime.Checked = False Then
             MnuToolItemConfigPasteLastwriteTime.Checked = True
         Else
@@ -628,7 +628,7 @@ Partial Public Class FrmTimestamp
         gcXmlConfig.pChkPasteLastwriteTime = MnuToolItemConfigPasteLastwriteTime.Checked
     End Sub
 
-    Private Sub MnuToolItemConfigDefaultValue_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MnuToolItemConfigDefaultValue_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuToolItemConfigDefaultValue.Click
         If MnuToolItemConfigDefaultValue.Checked = False Then
             MnuToolItemConfigDefaultValue.Checked = True
         Else
@@ -637,7 +637,7 @@ Partial Public Class FrmTimestamp
         gcXmlConfig.pChkDefaultValue = MnuToolItemConfigDefaultValue.Checked
     End Sub
 
-    Private Sub MnuToolItemConfigDeleteMessage_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MnuToolItemConfigDeleteMessage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuToolItemConfigDeleteMessage.Click
         If MnuToolItemConfigDeleteMessage.Checked = False Then
             MnuToolItemConfigDeleteMessage.Checked = True
         Else
@@ -657,7 +657,7 @@ Partial Public Class FrmTimestamp
 #End Region
 
 #Region "CtxtMnuTimestamp"
-    Private Sub CtxtMnuTimestamp_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub CtxtMnuTimestamp_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles CtxtMnuTimestamp.Opening
         Dim cDataGridView As DataGridView
 
         ' With pViewContextMenuStrip off, the menu is cancelled before it appears.
@@ -688,17 +688,17 @@ Partial Public Class FrmTimestamp
         End If
     End Sub
 
-    Private Sub CtxtMnuTimestampCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuTimestampCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtxtMnuTimestampCopy.Click
         TimestampCopy()
     End Sub
 
-    Private Sub CtxtMnuTimestampClear_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuTimestampClear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtxtMnuTimestampClear.Click
         TimestampClear()
     End Sub
 #End Region
 
 #Region "CtxtMnuRename"
-    Private Sub CtxtMnuRename_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub CtxtMnuRename_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles CtxtMnuRename.Opening
         If gcXmlConfig.pViewContextMenuStrip = False Then
             e.Cancel = True
         Else
@@ -712,13 +712,13 @@ Partial Public Class FrmTimestamp
         End If
     End Sub
 
-    Private Sub CtxtMnuRenameClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuRenameClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CtxtMnuRenameClear.Click
         RenameClear()
     End Sub
 #End Region
 
 #Region "CtxtMnuAttributes"
-    Private Sub CtxtMnuAttributes_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub CtxtMnuAttributes_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles CtxtMnuAttributes.Opening
         Dim cDataGridView As DataGridView
 
         If gcXmlConfig.pViewContextMenuStrip = False Then
@@ -747,11 +747,11 @@ Partial Public Class FrmTimestamp
         End If
     End Sub
 
-    Private Sub CtxtMnuAttributesCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuAttributesCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtxtMnuAttributesCopy.Click
         AttrStringCopy()
     End Sub
 
-    Private Sub CtxtMnuAttributesClear_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuAttributesClear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtxtMnuAttributesClear.Click
         AttrStringClear()
     End Sub
 #End Region

@@ -10,7 +10,7 @@ Partial Public Class FrmTimestamp
     '　　　：e：イベントを引き起こしたイベント
     '　備考：
     '-------------------------------------------------------------------------------
-    Private Sub CtxtMnuDgvFile_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub CtxtMnuDgvFile_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles CtxtMnuDgvFile.Opening
         ' Sets each context menu item to match the grid state whenever the menu opens. Time paste,
         ' rename and attribute paste follow their toolbar buttons. The shown code enables the time
         ' paste and rename buttons only after their inputs pass a check.
@@ -116,7 +116,7 @@ Partial Public Class FrmTimestamp
     '　　　：e：イベントを引き起こしたイベント
     '　備考：
     '-------------------------------------------------------------------------------
-    Private Sub CtxtMnuDgvFileItemSortAscending_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuDgvFileItemSortAscending_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtxtMnuDgvFileItemSortAscending.Click
 
         With DgvFile
 
@@ -132,7 +132,7 @@ Partial Public Class FrmTimestamp
     '　　　：e：イベントを引き起こしたイベント
     '　備考：
     '-------------------------------------------------------------------------------
-    Private Sub CtxtMnuDgvFileItemTimeCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuDgvFileItemTimeCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtxtMnuDgvFileItemTimeCopy.Click
         TimestampCopy()
     End Sub
 
@@ -142,7 +142,7 @@ Partial Public Class FrmTimestamp
     '　　　：e：イベントを引き起こしたイベント
     '　備考：
     '-------------------------------------------------------------------------------
-    Private Sub CtxtMnuDgvFileItemAttrCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuDgvFileItemAttrCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtxtMnuDgvFileItemAttrCopy.Click
         AttrStringCopy()
     End Sub
 
@@ -152,7 +152,7 @@ Partial Public Class FrmTimestamp
     '　　　：e：イベントを引き起こしたイベント
     '　備考：セル編集を開始する
     '-------------------------------------------------------------------------------
-    Private Sub CtxtMnuDgvFileItemFile_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuDgvFileItemFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtxtMnuDgvFileItemFile.Click
         ' Starts editing the file name of the current row. Rows(0) is read only to find the column
         ' index, which needs at least one row. The Opening handler disables this item when the
         ' list is empty.
@@ -183,7 +183,7 @@ Partial Public Class FrmTimestamp
     '　　　：e：イベントを引き起こしたイベント
     '　備考：セル編集を開始する
     '-------------------------------------------------------------------------------
-    Private Sub CtxtMnuDgvFileItemCreationTime_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuDgvFileItemCreationTime_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtxtMnuDgvFileItemCreationTime.Click
         ' Same steps as the file name edit, for the CREATION_TIME column.
         Dim lcDgv As DataGridView
         Dim lcCurrentColumn As Integer
@@ -208,7 +208,7 @@ Partial Public Class FrmTimestamp
     '　　　：e：イベントを引き起こしたイベント
     '　備考：セル編集を開始する
     '-------------------------------------------------------------------------------
-    Private Sub CtxtMnuDgvFileItemLastwriteTime_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuDgvFileItemLastwriteTime_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtxtMnuDgvFileItemLastwriteTime.Click
         ' Same steps as the file name edit, for the LASTWRITE_TIME column.
         Dim lcDgv As DataGridView
         Dim lcCurrentColumn As Integer
@@ -233,7 +233,7 @@ Partial Public Class FrmTimestamp
     '　　　：e：イベントを引き起こしたイベント
     '　備考：セル編集を開始する
     '-------------------------------------------------------------------------------
-    Private Sub CtxtMnuDgvFileItemLastaccessTime_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuDgvFileItemLastaccessTime_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtxtMnuDgvFileItemLastaccessTime.Click
         ' Same steps as the file name edit, for the LASTACCESS_TIME column.
         Dim lcDgv As DataGridView
         Dim lcCurrentColumn As Integer
@@ -258,7 +258,7 @@ Partial Public Class FrmTimestamp
     '　　　：e：イベントを引き起こしたイベント
     '　備考：
     '-------------------------------------------------------------------------------
-    Private Sub CtxtMnuDgvFileItemLastwriteTimePaste_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuDgvFileItemLastwriteTimePaste_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtxtMnuDgvFileItemLastwriteTimePaste.Click
         ' Passes True, where the toolbar paste button and the other paste item pass False.
         TimestampPaste(True)
     End Sub
@@ -269,7 +269,7 @@ Partial Public Class FrmTimestamp
     '　　　：e：イベントを引き起こしたイベント
     '　備考：
     '-------------------------------------------------------------------------------
-    Private Sub CtxtMnuDgvFileItemTimePaste_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuDgvFileItemTimePaste_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtxtMnuDgvFileItemTimePaste.Click
         TimestampPaste(False)
     End Sub
 
@@ -279,7 +279,7 @@ Partial Public Class FrmTimestamp
     '　　　：e：イベントを引き起こしたイベント
     '　備考：
     '-------------------------------------------------------------------------------
-    Private Sub CtxtMnuDgvFileItemRenameExec_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuDgvFileItemRenameExec_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtxtMnuDgvFileItemRenameExec.Click
         FileRenameExec()
     End Sub
 
@@ -289,7 +289,7 @@ Partial Public Class FrmTimestamp
     '　　　：e：イベントを引き起こしたイベント
     '　備考：
     '-------------------------------------------------------------------------------
-    Private Sub CtxtMnuDgvFileItemAttrPaste_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuDgvFileItemAttrPaste_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtxtMnuDgvFileItemAttrPaste.Click
         AttrStringPaste()
     End Sub
 
@@ -299,7 +299,7 @@ Partial Public Class FrmTimestamp
     '　　　：e：イベントを引き起こしたイベント
     '　備考：
     '-------------------------------------------------------------------------------
-    Private Sub CtxtMnuDgvFileItemDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CtxtMnuDgvFileItemDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtxtMnuDgvFileItemDelete.Click
         FileDeleteExec()
     End Sub
 
@@ -906,7 +906,7 @@ StopRefresh:
     '　戻値：
     '　備考：
     '-------------------------------------------------------------------------------
-    Private Sub TsBtnTimeClear_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub TsBtnTimeClear_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TsBtnTimeClear.Click
         TimestampClear()
     End Sub
 
@@ -1151,7 +1151,7 @@ StopRefresh:
     '　戻値：
     '　備考：
     '-------------------------------------------------------------------------------
-    Private Sub TsBtnRenameClear_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TsBtnRenameClear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TsBtnRenameClear.Click
         RenameClear()
     End Sub
 

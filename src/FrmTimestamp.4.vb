@@ -39,19 +39,19 @@ Partial Public Class FrmTimestamp
         End With
     End Sub
 
-    Private Sub TsBtnAttrClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TsBtnAttrClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsBtnAttrClear.Click
         AttrStringClear()
     End Sub
 
-    Private Sub TsBtnAttrCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TsBtnAttrCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TsBtnAttrCopy.Click
         AttrStringCopy()
     End Sub
 
-    Private Sub TsBtnAttrPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TsBtnAttrPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsBtnAttrPaste.Click
         AttrStringPaste()
     End Sub
 
-    Private Sub TsBtnAttrCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TsBtnAttrCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsBtnAttrCheck.Click
         With TsTxtAttrString
             ' Empty or whitespace-only input is rejected before the pattern test, so the user gets
             ' a separate message for it.
@@ -98,7 +98,7 @@ Partial Public Class FrmTimestamp
         End With
     End Sub
 
-    Private Sub TsBtnAttrProtect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TsBtnAttrProtect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsBtnAttrProtect.Click
         ToolStripAttributes_Disable()
     End Sub
 
@@ -149,7 +149,8 @@ Partial Public Class FrmTimestamp
     ''' command index, so TsBtnCommand07 gives 6. If a button is renamed in the designer, it falls
     ''' to Case Else and reports an internal error, and nothing runs.
     ''' </summary>
-    Private Sub TsBtnCommandXXXX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TsBtnCommandXXXX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsBtnCommand01.Click, TsBtnCommand02.Click, TsBtnCommand03.Click, TsBtnCommand04.Click, TsBtnCommand05.Click, _
+            TsBtnCommand06.Click, TsBtnCommand07.Click, TsBtnCommand08.Click, TsBtnCommand09.Click, TsBtnCommand10.Click
         Dim tsBtnCommandXX  As ToolStripButton = sender
         Dim nCommandIndex   As Integer
         ' The match is on the exact Name string, so a changed case or extra character in a button
@@ -287,7 +288,7 @@ Partial Public Class FrmTimestamp
     ''' box does nothing. Any text not listed falls to Case Else and is sent at ErrorLv, just like
     ''' the "ErrorLv" entry.
     ''' </summary>
-    Private Sub TsBtnMessageTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TsBtnMessageTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsBtnMessageTest.Click
         If TsCboMessageTest.Text = "" Then
             Exit Sub
         End If

@@ -549,7 +549,7 @@ Partial Public Class FrmTimestamp
   ''' 属性LABELクリック
   ''' </summary>
   Private Sub TsLblAttrString_Click(ByVal sender As System.Object, _
-                                    ByVal e As System.EventArgs)
+                                    ByVal e As System.EventArgs) Handles TsLblAttrString.Click
 
     If MnuToolItemConfigDefaultValue.Checked = True Then
       ' This field depends on TsBtnAttrPaste rather than TsBtnTimePaste. So the attribute field
