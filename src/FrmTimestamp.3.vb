@@ -471,7 +471,9 @@ StopRefresh:
         lcDgv = sender
 
         ' A cell left without changes ends here, so merely leaving a cell never touches the file.
-        If lcDgv.IsCurrentCellDirty = False Then
+        ' Mono's grid never marks the current cell dirty, so there a changed value counts too.
+        If lcDgv.IsCurrentCellDirty = False AndAlso _
+           Object.Equals(e.FormattedValue, lcDgv.Rows(e.RowIndex).Cells(e.ColumnIndex).FormattedValue) Then
             Return
         End If
 
