@@ -98,6 +98,12 @@ Partial Public Class FrmTimestamp
         TsTxtLastwriteTime.Width = gcXmlConfig.pWidthLastwriteTime
         TsTxtLastaccessTime.AutoSize = False
         TsTxtLastaccessTime.Width = gcXmlConfig.pWidthLastaccessTime
+        ' Mono lays a tool strip text box out at the width of its text, whatever its AutoSize and
+        ' Width, but keeps the hosted TextBox's MinimumSize: the same width given there holds each
+        ' box on its strip. Windows is unaffected by it.
+        TsTxtCreationTime.TextBox.MinimumSize = New Size(TsTxtCreationTime.Width, 0)
+        TsTxtLastwriteTime.TextBox.MinimumSize = New Size(TsTxtLastwriteTime.Width, 0)
+        TsTxtLastaccessTime.TextBox.MinimumSize = New Size(TsTxtLastaccessTime.Width, 0)
         ToolStripTimestampExecute_Disable()
 
         TsLblCreationTime.Font = gcXmlConfig.pFontLabel
@@ -140,6 +146,15 @@ Partial Public Class FrmTimestamp
         TsTxtRenameStep.Font = gcXmlConfig.pFontText
 
         TsBtnRenameClear.Visible = gcXmlConfig.pViewTsBtnClear
+        ' The designer's widths, held on Mono as the timestamp boxes' are. Mono lays a row of strips
+        ' out again only when one of them changes size: resized here, the rename strip moves the
+        ' attribute strip of its row to its right edge. Left to one pass with the attribute strip's
+        ' own resize, that move is lost and the two strips overlap.
+        TsTxtRenameFirst.TextBox.MinimumSize = New Size(140, 0)
+        TsTxtRenameLength.TextBox.MinimumSize = New Size(26, 0)
+        TsTxtRenameStart.TextBox.MinimumSize = New Size(34, 0)
+        TsTxtRenameStep.TextBox.MinimumSize = New Size(34, 0)
+        ToolStripRename.Width = ToolStripRename.PreferredSize.Width
         '==========================================================================================
         '   ToolStripAttributes
         '------------------------------------------------------------------------------------------
@@ -152,6 +167,7 @@ Partial Public Class FrmTimestamp
         ' column.
         TsTxtAttrString.AutoSize = False
         TsTxtAttrString.Width = gcXmlConfig.pWidthAttrString
+        TsTxtAttrString.TextBox.MinimumSize = New Size(TsTxtAttrString.Width, 0)
         ToolStripAttributes_Disable()
 
         TsLblAttrString.Font = gcXmlConfig.pFontLabel
@@ -350,6 +366,12 @@ Partial Public Class FrmTimestamp
             cPoint.X = 0
             cPoint.Y = ToolStripMessageTest.Location.Y + ToolStripMessageTest.Height
         End If
+
+        ' Mono keeps every strip, shown or hidden, in a row of the top panel, but sizes the panel by
+        ' flowing the shown strips across the window's width: the panel is held as tall as its rows.
+        With ToolStripContainer1.TopToolStripPanel
+            .MinimumSize = New Size(0, .Rows(.Rows.Length - 1).Bounds.Bottom)
+        End With
 
         ' The window size is applied before the splitter distance, so the saved distance is set
         ' against the restored panel size. SplitterDistance rejects values outside the range the

@@ -35,6 +35,30 @@ Public Class MenuTests
     End Sub
 
     <Fact>
+    Public Sub ShownStripsLieInTheTopPanelWithTheirBoxesBesideTheOtherItems()
+        WriteConfig("<ChkAttributes>true</ChkAttributes><ChkCommand>true</ChkCommand>" &
+                    "<Command01>Type=Exe;Image=;Text=ls;ToolTipText=;Command=ls;Argument=;</Command01>")
+        OpenForm()
+        Dim cPanel As ToolStripPanel = m_cForm.ToolStripContainer1.TopToolStripPanel
+
+        For Each iWidth As Integer In {m_cForm.Width, 1200}
+            m_cForm.Width = iWidth
+            Application.DoEvents()
+            Dim aStrips As ToolStrip() = cPanel.Controls.OfType(Of ToolStrip)().Where(Function(s) s.Visible).ToArray()
+            Assert.Equal(6, aStrips.Length)
+            For Each cStrip As ToolStrip In aStrips
+                Assert.True(cPanel.ClientRectangle.Contains(cStrip.Bounds), cStrip.Name & " " & iWidth)
+                Assert.DoesNotContain(aStrips, Function(s) s IsNot cStrip AndAlso s.Bounds.IntersectsWith(cStrip.Bounds))
+                Dim aItems As ToolStripItem() = cStrip.Items.Cast(Of ToolStripItem)().Where(Function(i) i.Available).ToArray()
+                Assert.All(aItems, Sub(i) Assert.Equal(ToolStripItemPlacement.Main, i.Placement))
+                For Each cBox As ToolStripTextBox In aItems.OfType(Of ToolStripTextBox)()
+                    Assert.DoesNotContain(aItems, Function(i) i IsNot cBox AndAlso i.Bounds.IntersectsWith(cBox.TextBox.Bounds))
+                Next
+            Next
+        Next
+    End Sub
+
+    <Fact>
     Public Sub GridMenuEnablesItsItemsByTheSelection()
         MakeFile("a.txt")
         MakeFile("b.txt")
