@@ -57,10 +57,10 @@ Public Class ClsComDataGridView
 
         With m_oDataGridView
             ' A saved -1 means no row was displayed, so nothing is restored. The position is also
-            ' not restored while the grid has no rows. The column is only restored together with
-            ' the row.
+            ' not restored while the grid has no rows, and a grid now shorter than the saved row
+            ' shows its last row. The column is only restored together with the row.
             If .RowCount > 0 AndAlso m_iFirstDisplayedScrollingRowIndex <> -1 Then
-                .FirstDisplayedScrollingRowIndex = m_iFirstDisplayedScrollingRowIndex
+                .FirstDisplayedScrollingRowIndex = Math.Min(m_iFirstDisplayedScrollingRowIndex, .RowCount - 1)
                 .FirstDisplayedScrollingColumnIndex = m_iFirstDisplayedScrollingColumnIndex
             End If
         End With

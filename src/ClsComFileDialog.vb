@@ -48,6 +48,7 @@ Public Class ClsComFileDialog
 			iDialogResult=DialogResult.Cancel
 		End If
 
+		oSaveFileDialog.Dispose()
 		oSaveFileDialog = Nothing
 		Return iDialogResult
 	End Function
@@ -89,6 +90,7 @@ Public Class ClsComFileDialog
 			iDialogResult=DialogResult.Cancel
 		End If
 
+		oOpenFileDialog.Dispose()
 		oOpenFileDialog = Nothing
 		Return iDialogResult
 	End Function

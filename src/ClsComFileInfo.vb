@@ -58,6 +58,8 @@ Public Class ClsComFileInfo
     ByVal cbFileInfo As Integer, _
     ByVal uFlags As Integer) As IntPtr
 
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
     '--------------------------------------------------------------------------------------------------
     ' 使用するアイコン取得方法
     '--------------------------------------------------------------------------------------------------
@@ -358,7 +360,9 @@ Public Class ClsComFileInfo
                 ' ファイルに関連付けられたアイコンから bitmap 生成
                 Select Case iGetIconApi
                     Case eUseIconApi.NETFramework
-                        m_oBitmap = New Bitmap(Icon.ExtractAssociatedIcon(sFullName).ToBitmap, 16, 16)
+                        Using ic As Icon = Icon.ExtractAssociatedIcon(sFullName), oIconBitmap As Bitmap = ic.ToBitmap
+                            m_oBitmap = New Bitmap(oIconBitmap, 16, 16)
+                        End Using
 
                     Case eUseIconApi.WIN32API
                         ' WIN32APIによるアイコン取得
@@ -378,8 +382,10 @@ Public Class ClsComFileInfo
                             Exit Try
                         End If
 
-                        Dim ic As Icon = Icon.FromHandle(shinfo.hIcon)
-                        m_oBitmap = New Bitmap(ic.ToBitmap, 16, 16)
+                        Using ic As Icon = Icon.FromHandle(shinfo.hIcon), oIconBitmap As Bitmap = ic.ToBitmap
+                            m_oBitmap = New Bitmap(oIconBitmap, 16, 16)
+                        End Using
+                        DestroyIcon(shinfo.hIcon)
 
                     Case eUseIconApi.Unknown
 
@@ -404,6 +410,7 @@ Public Class ClsComFileInfo
                     ' ディレクトリ
                     m_eFileType = eFileType.Directory
                     m_cFileInfo = Nothing
+                    m_oBitmap = Nothing
 
                 Else
                     ' 該当なし
@@ -420,6 +427,7 @@ Public Class ClsComFileInfo
         Catch ex As Exception
 
             m_cFileInfo = Nothing
+            m_eFileType = eFileType.Unknown
 
             m_sErrorMessage = "ファイル情報の取得に失敗しました."
             ' Chr(34) is a double quote, giving for example filename="C:\work\a.txt".
@@ -563,6 +571,7 @@ Public Class ClsComFileInfo
         Catch ex As Exception
 
             m_cFileInfo = Nothing
+            m_eFileType = eFileType.Unknown
 
             m_sErrorMessage = "属性の変更に失敗しました."
             m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), sFullNamexxx)
@@ -634,6 +643,7 @@ Public Class ClsComFileInfo
         Catch ex As Exception
 
             m_cFileInfo = Nothing
+            m_eFileType = eFileType.Unknown
 
             m_sErrorMessage = "ファイル名の変更に失敗しました."
             m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), sFullName)
@@ -695,9 +705,11 @@ Public Class ClsComFileInfo
 
                         m_cFileInfo.Attributes = m_cFileInfo.Attributes And Not FileAttributes.ReadOnly
 
-                        m_cFileInfo.CreationTime = value
-
-                        m_cFileInfo.Attributes = m_cFileInfo.Attributes Or FileAttributes.ReadOnly
+                        Try
+                            m_cFileInfo.CreationTime = value
+                        Finally
+                            m_cFileInfo.Attributes = m_cFileInfo.Attributes Or FileAttributes.ReadOnly
+                        End Try
                     Else
                         m_cFileInfo.CreationTime = value
                     End If
@@ -715,6 +727,7 @@ Public Class ClsComFileInfo
         Catch ex As Exception
 
             m_cFileInfo = Nothing
+            m_eFileType = eFileType.Unknown
 
             m_sErrorMessage = "作成日時の変更に失敗しました."
             m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), sFullName)
@@ -772,9 +785,11 @@ Public Class ClsComFileInfo
 
                         m_cFileInfo.Attributes = m_cFileInfo.Attributes And Not FileAttributes.ReadOnly
 
-                        m_cFileInfo.LastWriteTime = value
-
-                        m_cFileInfo.Attributes = m_cFileInfo.Attributes Or FileAttributes.ReadOnly
+                        Try
+                            m_cFileInfo.LastWriteTime = value
+                        Finally
+                            m_cFileInfo.Attributes = m_cFileInfo.Attributes Or FileAttributes.ReadOnly
+                        End Try
                     Else
                         m_cFileInfo.LastWriteTime = value
                     End If
@@ -791,6 +806,7 @@ Public Class ClsComFileInfo
         Catch ex As Exception
 
             m_cFileInfo = Nothing
+            m_eFileType = eFileType.Unknown
 
             m_sErrorMessage = "更新日時の変更に失敗しました."
             m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), sFullName)
@@ -848,9 +864,11 @@ Public Class ClsComFileInfo
 
                         m_cFileInfo.Attributes = m_cFileInfo.Attributes And Not FileAttributes.ReadOnly
 
-                        m_cFileInfo.LastAccessTime = value
-
-                        m_cFileInfo.Attributes = m_cFileInfo.Attributes Or FileAttributes.ReadOnly
+                        Try
+                            m_cFileInfo.LastAccessTime = value
+                        Finally
+                            m_cFileInfo.Attributes = m_cFileInfo.Attributes Or FileAttributes.ReadOnly
+                        End Try
                     Else
                         m_cFileInfo.LastAccessTime = value
                     End If
@@ -867,6 +885,7 @@ Public Class ClsComFileInfo
         Catch ex As Exception
 
             m_cFileInfo = Nothing
+            m_eFileType = eFileType.Unknown
 
             m_sErrorMessage = "アクセス日時の変更に失敗しました."
             m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), sFullName)
@@ -912,6 +931,7 @@ Public Class ClsComFileInfo
         Catch ex As Exception
 
             m_cFileInfo = Nothing
+            m_eFileType = eFileType.Unknown
 
             m_sErrorMessage = "ファイルの削除に失敗しました."
             m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), sFullname)
@@ -937,6 +957,8 @@ Public Class ClsComFileInfo
         Dim sFilename As String = ""
 
         Try
+
+            dArgInfo.Attributes = dArgInfo.Attributes And Not iAttr
 
             'カレントディレクトリ内の全てのファイルを処理する
             For Each f As FileInfo In dArgInfo.GetFiles

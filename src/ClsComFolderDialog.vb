@@ -44,6 +44,7 @@ Public Class ClsComFolderDialog
 			iDialogResult=DialogResult.Cancel
 		End If
 
+		oFolderBrowserDialog.Dispose()
 		oFolderBrowserDialog = Nothing
 		Return iDialogResult
 	End Function

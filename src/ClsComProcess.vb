@@ -175,8 +175,11 @@ End Function
         newProcess.StartInfo.Arguments = sArgument
         Try
             newProcess.Start()
+            ' Standard error is read while standard output is, so a command that fills standard
+            ' error first cannot block on it.
+            Dim tStderr As System.Threading.Tasks.Task(Of String) = newProcess.StandardError.ReadToEndAsync()
             m_sStdout = newProcess.StandardOutput.ReadToEnd()
-            m_sStderr = newProcess.StandardError.ReadToEnd()
+            m_sStderr = tStderr.Result
             newProcess.StartInfo.WorkingDirectory = String.Format("{0}\", Environment.GetEnvironmentVariable("SystemDrive"))
             newProcess.WaitForExit()
         Catch ex As Exception

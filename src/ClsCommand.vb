@@ -223,7 +223,7 @@ Public Class ClsCommand
         , ByVal sCommand10 As String _
         ) As Boolean
 
-        Dim bRet As Boolean
+        Dim bRet As Boolean = True
 
         ' Recounted from zero on every call, so calling SetData again fully replaces the previous
         ' configuration.
@@ -260,6 +260,8 @@ Public Class ClsCommand
             If SetCommandMember(m_tBtnCommand(i), sWorkConfig) = True Then
                 m_bCommandCount = m_bCommandCount + 1
             Else
+                ' An empty slot is skipped; a setting that is there but not valid is an error.
+                bRet = bRet AndAlso sWorkConfig.Trim = ""
                 With m_tBtnCommand(i)
                     .eCommandType = EnumCommandType.CommandNothing
                     .sBtnImage = ""

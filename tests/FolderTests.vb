@@ -23,6 +23,24 @@ Public Class FolderTests
     End Sub
 
     <Fact>
+    Public Sub AScrollRowSavedBeforeTheListShrankIsRestoredWithinIt()
+        For iFile As Integer = 1 To 40
+            MakeFile(String.Format("{0:00}.txt", iFile))
+        Next
+        OpenForm()
+        m_cForm.DgvFile.FirstDisplayedScrollingRowIndex = 35
+        Dim cScroll As New ClsComDataGridView(m_cForm.DgvFile)
+        For iFile As Integer = 1 To 40
+            File.Delete(Path.Combine(m_sDir, String.Format("{0:00}.txt", iFile)))
+        Next
+        m_cForm.TsBtnRefreshFolder.PerformClick()
+
+        cScroll.FirstDisplayedScrollingRefresh()
+
+        Assert.InRange(m_cForm.DgvFile.FirstDisplayedScrollingRowIndex, 0, m_cForm.DgvFile.RowCount - 1)
+    End Sub
+
+    <Fact>
     Public Sub F5OnAFilePathListsItsFolder()
         OpenForm()
         m_cForm.TsCboFolder.Text = Path.Combine(m_sSub, "c.txt")

@@ -9,16 +9,20 @@ Public Class StartTests
         Directory.CreateDirectory(Path.Combine(m_sDir, "sub"))
         MakeFile("a.txt", "abc")
         MakeFile("b.txt", New String("b"c, 2000))
+        Using oStream As New FileStream(Path.Combine(m_sDir, "c.bin"), FileMode.Create)
+            oStream.SetLength(3L * 1024 * 1024 * 1024)
+        End Using
 
         OpenForm()
 
         Assert.Equal(".", Names()(0))
         Assert.Equal("..", Names()(1))
         Assert.Equal("sub", Names()(2))
-        Assert.Equal({"a.txt", "b.txt"}, Names().Skip(3).OrderBy(Function(s) s))
-        Assert.Equal({1, 2, 3, 4, 5}, m_cForm.DgvFile.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells("NO").Value)))
+        Assert.Equal({"a.txt", "b.txt", "c.bin"}, Names().Skip(3).OrderBy(Function(s) s))
+        Assert.Equal({1, 2, 3, 4, 5, 6}, m_cForm.DgvFile.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells("NO").Value)))
         Assert.Equal(2000, Row("b.txt").Cells("SIZE_B").Value)
         Assert.Equal(2, Row("b.txt").Cells("SIZE_KB").Value)
+        Assert.Equal(3L * 1024 * 1024 * 1024, Row("c.bin").Cells("SIZE_B").Value)
         Assert.Equal(m_sDir, m_cForm.TsCboFolder.Text)
         Assert.StartsWith("- ChTimestamp Version 1.0.0.3 -", m_cForm.TxtMessage.Text)
         Assert.False(m_cForm.DgvFile.AllowUserToAddRows)
