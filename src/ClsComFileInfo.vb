@@ -307,7 +307,7 @@ Public Class ClsComFileInfo
             If pLengthKB > 0 Then
                 ' Zero stays 0 without the call. A 1500-byte file passes 1500/1024, about 1.46,
                 ' with 0 digits.
-                pLengthKB = ClsComMath.RowndUp(pLengthKB / 1024, 0)
+                pLengthKB = ClsComMath.RoundUp(pLengthKB / 1024, 0)
             End If
 
         End Get
@@ -548,7 +548,7 @@ Public Class ClsComFileInfo
 
         End Select
 
-        Dim sFullNamexxx As String = ""
+        Dim sFullName As String = ""
 
         Try
 
@@ -556,11 +556,11 @@ Public Class ClsComFileInfo
                 Case eFileType.File
                     ' The path is taken before the write, so the error detail can name it if the
                     ' write throws.
-                    sFullNamexxx = m_cFileInfo.FullName
+                    sFullName = m_cFileInfo.FullName
                     m_cFileInfo.Attributes = iAttr
 
                 Case eFileType.Directory
-                    sFullNamexxx = m_cDirectoryInfo.FullName
+                    sFullName = m_cDirectoryInfo.FullName
                     m_cDirectoryInfo.Attributes = iAttr
 
                 Case Else
@@ -574,7 +574,7 @@ Public Class ClsComFileInfo
             m_eFileType = eFileType.Unknown
 
             m_sErrorMessage = "属性の変更に失敗しました."
-            m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), sFullNamexxx)
+            m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), sFullName)
             m_sErrorException = ex.Message
             m_eErrorLevel = ClsMessage.eErrorLevel.ErrorLv
 
@@ -918,7 +918,7 @@ Public Class ClsComFileInfo
                     sFullname = m_cDirectoryInfo.FullName
 
                     '【内部不具合】ReadOnlyのフォルダが消せない
-                    RemoveeAttributes(m_cDirectoryInfo, FileAttributes.ReadOnly)
+                    RemoveAttributes(m_cDirectoryInfo, FileAttributes.ReadOnly)
 
                     '再帰的フォルダ削除
                     IO.Directory.Delete(sFullname, True)
@@ -952,7 +952,7 @@ Public Class ClsComFileInfo
     ''' <param name="dArgInfo">処理対象のフォルダ情報</param>
     ''' <param name="iAttr">属性</param>
     ''' <returns>True(正常) I False(異常)</returns>
-    Private Function RemoveeAttributes(ByVal dArgInfo As DirectoryInfo, ByVal iAttr As FileAttributes) As Boolean
+    Private Function RemoveAttributes(ByVal dArgInfo As DirectoryInfo, ByVal iAttr As FileAttributes) As Boolean
 
         Dim sFilename As String = ""
 
@@ -988,7 +988,7 @@ Public Class ClsComFileInfo
 
         'サブディレクトリを取得して、再帰的にサブディレクトリでこの処理を呼び出す
         For Each dir As DirectoryInfo In dArgInfo.GetDirectories()
-            RemoveeAttributes(dir, iAttr)
+            RemoveAttributes(dir, iAttr)
         Next
 
         Return True

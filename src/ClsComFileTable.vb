@@ -94,7 +94,7 @@ Public Class ClsComFileTable
         ' sorts before "9a.txt".
         m_dt.Columns.Add("SORT_NAME", Type.GetType("System.String"))        'ソート用ファイル名
         m_dt.Columns.Add("FULL_NAME", Type.GetType("System.String"))        'フルパス名
-        m_dt.Columns.Add("SIZE_B", Type.GetType("System.Int64"))            'サイズ(Bite単位)
+        m_dt.Columns.Add("SIZE_B", Type.GetType("System.Int64"))            'サイズ(Byte単位)
         m_dt.Columns.Add("SIZE_KB", Type.GetType("System.Int32"))           'サイズ(KByte単位)
         m_dt.Columns.Add("CREATION_TIME", Type.GetType("System.DateTime"))          '作成日時
         m_dt.Columns.Add("LASTWRITE_TIME", Type.GetType("System.DateTime"))         '更新日時

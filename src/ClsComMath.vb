@@ -143,16 +143,16 @@ Public Class ClsComMath
     ''' <param name="iDigits">丸め位置</param>
     ''' <returns>四捨五入後の値</returns>
     ''' <remarks>例) dValue=1.615  iDigits=2  戻り値=1.62</remarks>
-    Public Shared Function Rownd(ByVal dValue As Double, ByVal iDigits As Integer) As Double
+    Public Shared Function Round(ByVal dValue As Double, ByVal iDigits As Integer) As Double
         ' Halves round away from zero. For example, 1.25 with 1 digit gives
         ' Floor(12.5+0.5)/10=1.3, and -1.25 gives -1.3. A negative iDigits rounds to tens: 1234
         ' with -1 gives 1230.
         Dim dAdj As Double = Math.Pow(10, iDigits)
 
         If dValue > 0.0 Then
-            Rownd = Math.Floor(dValue * dAdj + 0.5) / dAdj
+            Round = Math.Floor(dValue * dAdj + 0.5) / dAdj
         Else
-            Rownd = Math.Ceiling(dValue * dAdj - 0.5) / dAdj
+            Round = Math.Ceiling(dValue * dAdj - 0.5) / dAdj
         End If
     End Function
 
@@ -163,17 +163,17 @@ Public Class ClsComMath
     ''' <param name="iDigits">丸め位置</param>
     ''' <returns>四捨五入後の値</returns>
     ''' <remarks>例) dValue=1.615  iDigits=2  戻り値=1.61</remarks>
-    Public Shared Function RowndDown(ByVal dValue As Double, ByVal iDigits As Integer) As Double
+    Public Shared Function RoundDown(ByVal dValue As Double, ByVal iDigits As Integer) As Double
         ' This truncates toward zero for any iDigits. For example, 1.619 with 2 digits gives 1.61,
         ' and -1.619 gives -1.61.
         Dim dAdj As Double = Math.Pow(10, iDigits)
 
         If dValue > 0.0 Then
             '0より大きい場合は小数点第3位を切り捨てる
-            RowndDown = Math.Floor(dValue * dAdj) / dAdj
+            RoundDown = Math.Floor(dValue * dAdj) / dAdj
         Else
             '0より小さい場合は小数点第3位を切上げ
-            RowndDown = Math.Ceiling(dValue * dAdj) / dAdj
+            RoundDown = Math.Ceiling(dValue * dAdj) / dAdj
         End If
     End Function
 
@@ -184,17 +184,17 @@ Public Class ClsComMath
     ''' <param name="iDigits">丸め位置</param>
     ''' <returns>四捨五入後の値</returns>
     ''' <remarks>例) dValue=1.615  iDigits=2  戻り値=1.62</remarks>
-    Public Shared Function RowndUp(ByVal dValue As Double, ByVal iDigits As Integer) As Double
+    Public Shared Function RoundUp(ByVal dValue As Double, ByVal iDigits As Integer) As Double
         ' This moves away from zero. For example, 1.611 with 2 digits gives 1.62, and -1.611 gives
         ' -1.62.
         Dim dAdj As Double = Math.Pow(10, iDigits)
 
         If dValue > 0.0 Then
             '0より大きい場合は小数点第3位を切り上げる
-            RowndUp = Math.Ceiling(dValue * dAdj) / dAdj
+            RoundUp = Math.Ceiling(dValue * dAdj) / dAdj
         Else
             '0より小さい場合は小数点第3位を切り下げ
-            RowndUp = Math.Floor(dValue * dAdj) / dAdj
+            RoundUp = Math.Floor(dValue * dAdj) / dAdj
         End If
     End Function
 End Class

@@ -56,7 +56,7 @@ End Sub
 '=======================================
 '[機能]指定された名前のプロセスが存在するかどうか.
 '[引数]sProcessName プロセス名.
-    '[戻値]False： 見つからない. Ture： 見つかった.
+    '[戻値]False： 見つからない. True： 見つかった.
 '=======================================
 Public Function ChkProcessName( sProcessName As String ) As Boolean
 Dim iCount As Integer = 0
@@ -78,7 +78,7 @@ End Function
 '　・[in]sArgument：引数.
 '[戻値]True->成功、False->失敗.
 '=======================================
-    Public Function AplicationCommandExec(ByVal sCommand As String, ByVal sArgument As String) As Boolean
+    Public Function ApplicationCommandExec(ByVal sCommand As String, ByVal sArgument As String) As Boolean
         ' Starts the command and returns without waiting for it or reading its output. True
         ' means only that Start succeeded.
         Dim newProcess As New Process()

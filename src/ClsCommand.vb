@@ -102,7 +102,7 @@ Public Class ClsCommand
     ''' The index is ignored; this returns whatever the latest ChCommandArgument calls built, for
     ''' whichever slot they used.
     ''' </summary>
-    Public ReadOnly Property pCommandArgumentChenged(ByVal index As Integer) As String
+    Public ReadOnly Property pCommandArgumentChanged(ByVal index As Integer) As String
         Get
             Return m_sWorkCommandArgument
         End Get
@@ -152,7 +152,7 @@ Public Class ClsCommand
     '**********************************************************
     '機能：コマンド実行　※「Cmd」「Exe」対応
     '引数：(I/ )iIndex =
-    '戻値：True:Sucsess/False:Error
+    '戻値：True:Success/False:Error
     '備考：2010.04.02
     '**********************************************************
     Public Function Execute(ByVal iIndex As Integer) As Boolean
@@ -166,7 +166,7 @@ Public Class ClsCommand
                 ' Runs with the argument built by ChCommandArgument, which must be called first.
                 ' On failure, the error details are copied into the inherited error members before
                 ' returning False.
-                If cComProcess.AplicationCommandExec(m_tBtnCommand(iIndex).sCommandName, m_sWorkCommandArgument) = False Then
+                If cComProcess.ApplicationCommandExec(m_tBtnCommand(iIndex).sCommandName, m_sWorkCommandArgument) = False Then
                     m_sErrorMessage = cComProcess.pErrorMessage
                     m_sErrorDetail = cComProcess.pErrorDetail
                     m_sErrorException = cComProcess.pErrorException
@@ -208,7 +208,7 @@ Public Class ClsCommand
     '　　：(I/ )sCommand03 =
     '　　：(I/ )sCommand04 =
     '　　：(I/ )sCommand05 =
-    '戻値：True:Sucsess/False:Error
+    '戻値：True:Success/False:Error
     '備考：2010.04.09
     '**********************************************************
     Public Function SetData(ByVal sCommand01 As String _
@@ -278,7 +278,7 @@ Public Class ClsCommand
     '機能：コマンド設定データ設定
     '引数：(I/O)tAplConfig =
     '　　：(I/ )sSettings =
-    '戻値：True:Sucs/False:Err
+    '戻値：True:Success/False:Err
     '備考：2010.04.09
     '**********************************************************
     Private Function SetCommandMember(ByRef tAplConfig As TypAplConfig, ByVal sSettings As String) As Boolean

@@ -217,7 +217,7 @@ Partial Public Class FrmTimestamp
                 sFullname = .Rows(nRowIndex).Cells("FULL_NAME").Value
                 sFilename = .Rows(nRowIndex).Cells("FILE_NAME").Value
                 ' Arguments for every selected row are folded in before Execute. The echo line
-                ' below reads pCommandArgumentChenged only after the whole selection has been
+                ' below reads pCommandArgumentChanged only after the whole selection has been
                 ' applied.
                 gcXmlConfig.m_cCommand.ChCommandArgument(nCommandIndex, sFullname, sFilename, nCounter)
                 nCounter += 1
@@ -230,7 +230,7 @@ Partial Public Class FrmTimestamp
             .pErrorLevel = ClsMessage.eErrorLevel.TextLv
             .pErrorMessage = String.Format(">{0}{1}", _
                                            gcXmlConfig.m_cCommand.pCommandName(nCommandIndex), _
-                                           gcXmlConfig.m_cCommand.pCommandArgumentChenged(nCommandIndex))
+                                           gcXmlConfig.m_cCommand.pCommandArgumentChanged(nCommandIndex))
             .pErrorDetail = ""
             .pErrorException = ""
             .Output()
