@@ -41,7 +41,7 @@ Public Class ClsCommand
     ''' Counts the slots that parsed successfully, not the highest slot used; empty slots may lie
     ''' between filled ones.
     ''' </summary>
-    Private m_bCommandCount As Integer = 0
+    Private m_iCommandCount As Integer = 0
     ''' <summary>コマンド設定情報　構造体（添字「0」不使用）</summary>
     Private m_tBtnCommand(eCommandMax) As TypAplConfig
     ''' <summary>制御用：Timestampリスト　ファイル名：コマンド仮置</summary>
@@ -61,7 +61,7 @@ Public Class ClsCommand
     End Property
     Public ReadOnly Property pCount() As Integer
         Get
-            Return m_bCommandCount
+            Return m_iCommandCount
         End Get
     End Property
     ''' <summary>
@@ -227,7 +227,7 @@ Public Class ClsCommand
 
         ' Recounted from zero on every call, so calling SetData again fully replaces the previous
         ' configuration.
-        m_bCommandCount = 0
+        m_iCommandCount = 0
         'コマンド空で初期化
         For i As Integer = 0 To (eCommandMax - 1)
             Dim sWorkConfig As String = ""
@@ -258,7 +258,7 @@ Public Class ClsCommand
             ' SetCommandMember may have written some fields before rejecting a later one, so a
             ' failed slot is cleared completely here.
             If SetCommandMember(m_tBtnCommand(i), sWorkConfig) = True Then
-                m_bCommandCount = m_bCommandCount + 1
+                m_iCommandCount = m_iCommandCount + 1
             Else
                 ' An empty slot is skipped; a setting that is there but not valid is an error.
                 bRet = bRet AndAlso sWorkConfig.Trim = ""

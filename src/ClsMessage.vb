@@ -394,25 +394,25 @@ Public Class ClsMessage
     ''' </history>
     Public Sub ProgressBarStart(ByVal iMinimum As Integer, ByVal iMaximum As Integer)
 
-        Dim SProCsvFileLoop As ToolStripProgressBar
+        Dim SProDgvFileLoop As ToolStripProgressBar
 
         ' The strip must contain a ToolStripProgressBar keyed "SProDgvFileLoop".
-        SProCsvFileLoop = CType(m_oStatusStrip.Items("SProDgvFileLoop"), System.Windows.Forms.ToolStripProgressBar)
+        SProDgvFileLoop = CType(m_oStatusStrip.Items("SProDgvFileLoop"), System.Windows.Forms.ToolStripProgressBar)
 
-        SProCsvFileLoop.Minimum = iMinimum  ' 最小値
-        SProCsvFileLoop.Maximum = iMaximum  ' 最大値
-        SProCsvFileLoop.Visible = True
+        SProDgvFileLoop.Minimum = iMinimum  ' 最小値
+        SProDgvFileLoop.Maximum = iMaximum  ' 最大値
+        SProDgvFileLoop.Visible = True
 
     End Sub
     Public Sub ProgressBarSetValue(ByVal iValue As Integer)
 
-        Dim SProCsvFileLoop As ToolStripProgressBar
+        Dim SProDgvFileLoop As ToolStripProgressBar
 
-        SProCsvFileLoop = CType(m_oStatusStrip.Items("SProDgvFileLoop"), System.Windows.Forms.ToolStripProgressBar)
+        SProDgvFileLoop = CType(m_oStatusStrip.Items("SProDgvFileLoop"), System.Windows.Forms.ToolStripProgressBar)
 
         ' The value must lie between Minimum and Maximum, or ProgressBar raises
         ' ArgumentOutOfRangeException.
-        SProCsvFileLoop.Value = iValue
+        SProDgvFileLoop.Value = iValue
 
         ' Refresh repaints at once, so progress shows even while a loop keeps the UI thread busy.
         m_oStatusStrip.Refresh()
@@ -420,13 +420,13 @@ Public Class ClsMessage
     End Sub
     Public Sub ProgressBarEnd()
 
-        Dim SProCsvFileLoop As ToolStripProgressBar
+        Dim SProDgvFileLoop As ToolStripProgressBar
 
-        SProCsvFileLoop = CType(m_oStatusStrip.Items("SProDgvFileLoop"), System.Windows.Forms.ToolStripProgressBar)
+        SProDgvFileLoop = CType(m_oStatusStrip.Items("SProDgvFileLoop"), System.Windows.Forms.ToolStripProgressBar)
 
         ' Resetting to Minimum means the next start begins empty.
-        SProCsvFileLoop.Value = SProCsvFileLoop.Minimum ' 最小値
-        SProCsvFileLoop.Visible = False
+        SProDgvFileLoop.Value = SProDgvFileLoop.Minimum ' 最小値
+        SProDgvFileLoop.Visible = False
 
         m_oStatusStrip.Refresh()
 

@@ -134,17 +134,17 @@ Public Class ClsXmlConfig
             End If
         End Get
         Set(ByVal value As Boolean)
-            Dim ePasteTarget As String
+            Dim sPasteTarget As String
             If value Then
-                ePasteTarget = eTimestampPasteTargetToString(eTimestampPasteTarget.LastwriteTime)
+                sPasteTarget = eTimestampPasteTargetToString(eTimestampPasteTarget.LastwriteTime)
             Else
                 ' Clearing the check does not restore any earlier mix; it always stores all
                 ' three targets.
-                ePasteTarget = eTimestampPasteTargetToString(eTimestampPasteTarget.CreationTime Or _
+                sPasteTarget = eTimestampPasteTargetToString(eTimestampPasteTarget.CreationTime Or _
                                                              eTimestampPasteTarget.LastwriteTime Or _
                                                              eTimestampPasteTarget.LastaccessTime)
             End If
-            m_cXmlFile.m_sTimestampPasteTarget = ePasteTarget
+            m_cXmlFile.m_sTimestampPasteTarget = sPasteTarget
         End Set
     End Property
     Public Property pChkDefaultValue() As Boolean

@@ -149,13 +149,13 @@ Partial Public Class FrmTimestamp
     ''' command index, so TsBtnCommand07 gives 6. If a button is renamed in the designer, it falls
     ''' to Case Else and reports an internal error, and nothing runs.
     ''' </summary>
-    Private Sub TsBtnCommandXXXX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsBtnCommand01.Click, TsBtnCommand02.Click, TsBtnCommand03.Click, TsBtnCommand04.Click, TsBtnCommand05.Click, _
+    Private Sub TsBtnCommand_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsBtnCommand01.Click, TsBtnCommand02.Click, TsBtnCommand03.Click, TsBtnCommand04.Click, TsBtnCommand05.Click, _
             TsBtnCommand06.Click, TsBtnCommand07.Click, TsBtnCommand08.Click, TsBtnCommand09.Click, TsBtnCommand10.Click
-        Dim tsBtnCommandXX  As ToolStripButton = sender
+        Dim tsBtnCommand    As ToolStripButton = sender
         Dim nCommandIndex   As Integer
         ' The match is on the exact Name string, so a changed case or extra character in a button
         ' name lands in Case Else.
-        Select Case tsBtnCommandXX.Name
+        Select Case tsBtnCommand.Name
             Case "TsBtnCommand01" : nCommandIndex = 0
             Case "TsBtnCommand02" : nCommandIndex = 1
             Case "TsBtnCommand03" : nCommandIndex = 2
@@ -170,7 +170,7 @@ Partial Public Class FrmTimestamp
                 With gcMessage
                     .pErrorLevel = ClsMessage.eErrorLevel.MinorLv
                     .pErrorMessage = String.Format("プログラム内部で致命的なエラーが発生しました.")
-                    .pErrorDetail = String.Format("定義されているオブジェクト名({0})は有効な名前ではありません.", tsBtnCommandXX.Name)
+                    .pErrorDetail = String.Format("定義されているオブジェクト名({0})は有効な名前ではありません.", tsBtnCommand.Name)
                     .pErrorException = ""
                     .Output()
                 End With
