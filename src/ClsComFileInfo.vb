@@ -430,8 +430,8 @@ Public Class ClsComFileInfo
             m_eFileType = eFileType.Unknown
 
             m_sErrorMessage = "ファイル情報の取得に失敗しました."
-            ' Chr(34) is a double quote, giving for example filename="C:\work\a.txt".
-            m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), sFullName)
+            ' This gives for example filename="C:\work\a.txt".
+            m_sErrorDetail = String.Format("filename={0}{1}{0}", ControlChars.Quote, sFullName)
             m_sErrorException = ex.Message
             m_eErrorLevel = ClsMessage.eErrorLevel.ErrorLv
 
@@ -574,7 +574,7 @@ Public Class ClsComFileInfo
             m_eFileType = eFileType.Unknown
 
             m_sErrorMessage = "属性の変更に失敗しました."
-            m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), sFullName)
+            m_sErrorDetail = String.Format("filename={0}{1}{0}", ControlChars.Quote, sFullName)
             m_sErrorException = ex.Message
             m_eErrorLevel = ClsMessage.eErrorLevel.ErrorLv
 
@@ -646,7 +646,7 @@ Public Class ClsComFileInfo
             m_eFileType = eFileType.Unknown
 
             m_sErrorMessage = "ファイル名の変更に失敗しました."
-            m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), sFullName)
+            m_sErrorDetail = String.Format("filename={0}{1}{0}", ControlChars.Quote, sFullName)
             m_sErrorException = ex.Message
             m_eErrorLevel = ClsMessage.eErrorLevel.ErrorLv
 
@@ -730,7 +730,7 @@ Public Class ClsComFileInfo
             m_eFileType = eFileType.Unknown
 
             m_sErrorMessage = "作成日時の変更に失敗しました."
-            m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), sFullName)
+            m_sErrorDetail = String.Format("filename={0}{1}{0}", ControlChars.Quote, sFullName)
             m_sErrorException = ex.Message
             m_eErrorLevel = ClsMessage.eErrorLevel.ErrorLv
 
@@ -809,7 +809,7 @@ Public Class ClsComFileInfo
             m_eFileType = eFileType.Unknown
 
             m_sErrorMessage = "更新日時の変更に失敗しました."
-            m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), sFullName)
+            m_sErrorDetail = String.Format("filename={0}{1}{0}", ControlChars.Quote, sFullName)
             m_sErrorException = ex.Message
             m_eErrorLevel = ClsMessage.eErrorLevel.ErrorLv
 
@@ -888,7 +888,7 @@ Public Class ClsComFileInfo
             m_eFileType = eFileType.Unknown
 
             m_sErrorMessage = "アクセス日時の変更に失敗しました."
-            m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), sFullName)
+            m_sErrorDetail = String.Format("filename={0}{1}{0}", ControlChars.Quote, sFullName)
             m_sErrorException = ex.Message
             m_eErrorLevel = ClsMessage.eErrorLevel.ErrorLv
 
@@ -934,7 +934,7 @@ Public Class ClsComFileInfo
             m_eFileType = eFileType.Unknown
 
             m_sErrorMessage = "ファイルの削除に失敗しました."
-            m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), sFullname)
+            m_sErrorDetail = String.Format("filename={0}{1}{0}", ControlChars.Quote, sFullname)
             m_sErrorException = ex.Message
             m_eErrorLevel = ClsMessage.eErrorLevel.ErrorLv
 
@@ -978,7 +978,7 @@ Public Class ClsComFileInfo
             m_cFileInfo = Nothing
 
             m_sErrorMessage = String.Format("属性の変更に失敗しました.({0})", iAttr)
-            m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), sFilename)
+            m_sErrorDetail = String.Format("filename={0}{1}{0}", ControlChars.Quote, sFilename)
             m_sErrorException = ex.Message
             m_eErrorLevel = ClsMessage.eErrorLevel.ErrorLv
 

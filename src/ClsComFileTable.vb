@@ -268,7 +268,7 @@ Public Class ClsComFileTable
             ' This catches failures from GetDirectories itself and any exception raised while
             ' filling the rows.
             m_sErrorMessage = "フォルダ情報の取得に失敗しました."
-            m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), m_sFullName)
+            m_sErrorDetail = String.Format("filename={0}{1}{0}", ControlChars.Quote, m_sFullName)
             m_sErrorException = ex.Message
             m_eErrorLevel = ClsMessage.eErrorLevel.ErrorLv
             Return False
@@ -317,7 +317,7 @@ Public Class ClsComFileTable
             Next
         Catch ex As Exception
             m_sErrorMessage = "ファイル情報の取得に失敗しました."
-            m_sErrorDetail = String.Format("filename={0}{1}{0}", Chr(34), m_sFullName)
+            m_sErrorDetail = String.Format("filename={0}{1}{0}", ControlChars.Quote, m_sFullName)
             m_sErrorException = ex.Message
             m_eErrorLevel = ClsMessage.eErrorLevel.ErrorLv
             Return False

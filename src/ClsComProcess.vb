@@ -47,10 +47,8 @@ Public Sub New()
 ' Process names are captured once here, so processes started or ended later are not
 ' seen by ChkProcessName.
 Dim myProcess As Process() = Process.GetProcesses()
-Dim strModuleName As String = String.Empty
         For Each aProcess As Process In myProcess
-            Dim ProcessName As String = aProcess.ProcessName
-            m_sProcessName.Add(ProcessName)
+            m_sProcessName.Add(aProcess.ProcessName)
 Next
 End Sub
 '=======================================

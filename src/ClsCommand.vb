@@ -137,7 +137,7 @@ Public Class ClsCommand
             m_sWorkCommandArgument = m_tBtnCommand(iIndex).sCommandArgument
         End If
         'クォートと一緒で置換
-        m_sWorkCommandArgument = m_sWorkCommandArgument.Replace(String.Format(" fullname$"), String.Format(" {0}{1}{0}", """"c, sFullName))
+        m_sWorkCommandArgument = m_sWorkCommandArgument.Replace(" fullname$", String.Format(" {0}{1}{0}", """"c, sFullName))
         ' " fullname$" is replaced on the first call and is then gone, while " fullname2$" is
         ' replaced only on the call with iCountN = 2. For example, " fullname1$ fullname2$" with
         ' C:\a.txt and C:\b.txt gives ' "C:\a.txt" "C:\b.txt"'. The trailing "$" keeps "
@@ -145,7 +145,7 @@ Public Class ClsCommand
         m_sWorkCommandArgument = m_sWorkCommandArgument.Replace(String.Format(" fullname{0}$", iCountN), String.Format(" {0}{1}{0}", """"c, sFullName))
         ' Only tokens preceded by a space are replaced; SetCommandMember adds a leading space so a
         ' token at the very start also matches.
-        m_sWorkCommandArgument = m_sWorkCommandArgument.Replace(String.Format(" filename$"), String.Format(" {0}{1}{0}", """"c, sFileName))
+        m_sWorkCommandArgument = m_sWorkCommandArgument.Replace(" filename$", String.Format(" {0}{1}{0}", """"c, sFileName))
         m_sWorkCommandArgument = m_sWorkCommandArgument.Replace(String.Format(" filename{0}$", iCountN), String.Format(" {0}{1}{0}", """"c, sFileName))
 
     End Sub
@@ -292,9 +292,7 @@ Public Class ClsCommand
             ' Exactly 7 parts are required, so six semicolons are needed and no value may contain
             ' ";". The seventh part is never read. Example:
             ' "Type=Apl;Image=;Text=Edit;ToolTipText=Open;Command=notepad.exe;Argument=fullname$;".
-            Dim tmpStringArray As String() = sSettings.Split(";")
-            Dim i As Integer = tmpStringArray.Length
-            If i <> 7 Then
+            If sSettings.Split(";").Length <> 7 Then
                 'データ不足
                 Return False
             End If

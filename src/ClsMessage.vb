@@ -753,8 +753,7 @@ Public Class ClsMessage
         Dim messageException As String
 
         ' 日付と区切り文字の生成
-        Dim strDate As String = "" & _
-                                Now.ToString("yyyy/MM/dd HH:mm:ss")
+        Dim strDate As String = Now.ToString("yyyy/MM/dd HH:mm:ss")
 
         Dim objStreamWriter As StreamWriter = Nothing        ' StreamWriter変数の宣言
 
@@ -1117,7 +1116,7 @@ Public Class ClsMessage
         iToday = ClsComMath.Int32TryParse(dtToday.ToString("yyyyMMdd"))
 
         'ファイル数のテーブルコントロール
-        sLogFolder = Regex.Replace(m_sLogFileName.ToString, "(?!.*\\).", "")
+        sLogFolder = Regex.Replace(m_sLogFileName, "(?!.*\\).", "")
         ' Only the top folder is searched. Extension matching on Windows ignores case, so ".log"
         ' files are included.
         Files = Directory.GetFiles(sLogFolder, "*.Log", System.IO.SearchOption.TopDirectoryOnly)

@@ -535,7 +535,7 @@ Public Class ClsXmlConfig
         If File.Exists(m_sXmlFile) = False Then
             m_bConfigFileExist = False
             ' Without a settings file the home directory starts as the program folder.
-            m_cXmlFile.m_sHomeDirectory = String.Format("{0}", Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location))
+            m_cXmlFile.m_sHomeDirectory = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
         Else
             'XML設定ファイルの読込み
             objSerializer = New XmlSerializer(GetType(ClsXmlConfigFile))
@@ -556,7 +556,7 @@ Public Class ClsXmlConfig
 
             'ホームディレクトリが存在しない場合
             If Directory.Exists(m_cXmlFile.m_sHomeDirectory) = False Then
-                m_cXmlFile.m_sHomeDirectory = String.Format("{0}", Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location))
+                m_cXmlFile.m_sHomeDirectory = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
             End If
 
             'コマンド実行の設定.

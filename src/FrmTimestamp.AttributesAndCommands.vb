@@ -66,12 +66,11 @@ Partial Public Class FrmTimestamp
                 Return
             End If
 
-            Dim InputText As String = .Text
             ' The text must be exactly five characters, one per position, in the order D, R, H, S,
             ' A. Each position holds its letter or "-". The match is case sensitive, so "D--S-"
             ' passes while "d----" and "DRH" fail. Only the emptiness test trims, so leading or
             ' trailing spaces make the pattern fail.
-            If (System.Text.RegularExpressions.Regex.IsMatch(InputText, "^[D-][R-][H-][S-][A-]$")) Then
+            If (System.Text.RegularExpressions.Regex.IsMatch(.Text, "^[D-][R-][H-][S-][A-]$")) Then
             Else
                 With gcMessage
                     .pErrorLevel = ClsMessage.eErrorLevel.NoActionLv

@@ -1,4 +1,3 @@
-Imports ChTimestamp.ClsConstants
 Imports System.ComponentModel
 Imports System.Text.RegularExpressions
 Partial Public Class FrmTimestamp
@@ -1180,7 +1179,6 @@ StopRefresh:
         ' enables renaming. It stops at the first bad field, and defaults already written stay in
         ' place.
         Dim lcTsTxt As ToolStripTextBox
-        Dim lcPatter As String
 
         '------------------------------------------------------------
         '　先頭ファイル名のチェック
@@ -1217,9 +1215,7 @@ StopRefresh:
             lcTsTxt.Text = "3"
         Else
 
-            lcPatter = lcTsTxt.Text
-
-            If Regex.IsMatch(lcPatter, "^[1-7]$") = False Then
+            If Regex.IsMatch(lcTsTxt.Text, "^[1-7]$") = False Then
                 With gcMessage
                     .pErrorLevel = ClsMessage.eErrorLevel.NoActionLv
                     .pErrorMessage1st = String.Format("数字桁数が間違っています.")
@@ -1244,9 +1240,7 @@ StopRefresh:
             lcTsTxt.Text = "1"
         Else
 
-            lcPatter = lcTsTxt.Text
-
-            If Regex.IsMatch(lcPatter, "^[0-9]$|^[1-9][0-9]$|^100$") = False Then
+            If Regex.IsMatch(lcTsTxt.Text, "^[0-9]$|^[1-9][0-9]$|^100$") = False Then
                 With gcMessage
                     .pErrorLevel = ClsMessage.eErrorLevel.NoActionLv
                     .pErrorMessage1st = String.Format("初期値が間違っています.")
@@ -1270,9 +1264,7 @@ StopRefresh:
             lcTsTxt.Text = "1"
         Else
 
-            lcPatter = lcTsTxt.Text
-
-            If Regex.IsMatch(lcPatter, "^[1-9]$|^[1-9][0-9]$|^100$") = False Then
+            If Regex.IsMatch(lcTsTxt.Text, "^[1-9]$|^[1-9][0-9]$|^100$") = False Then
                 With gcMessage
                     .pErrorLevel = ClsMessage.eErrorLevel.NoActionLv
                     .pErrorMessage1st = String.Format("増分値が間違っています.")
