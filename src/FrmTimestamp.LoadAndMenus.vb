@@ -256,7 +256,7 @@ Partial Public Class FrmTimestamp
                     ' index 3 as "03".
                     If gcXmlConfig.pSolusion = ClsXmlConfig.eSolusion.Debug Then
                         '------------------------------------------------------------------------------
-                        '   gcMessage : ErrorLv
+                        '   gcMessage : TextLv
                         '------------------------------------------------------------------------------
                         With gcMessage
                             .pErrorLevel = ClsMessage.eErrorLevel.TextLv
@@ -270,7 +270,7 @@ Partial Public Class FrmTimestamp
                             .Output()
                         End With
                         '------------------------------------------------------------------------------
-                        '   gcMessage : ErrorLv
+                        '   gcMessage : TextLv
                         '------------------------------------------------------------------------------
                         With gcMessage
                             .pErrorLevel = ClsMessage.eErrorLevel.TextLv
